@@ -171,7 +171,7 @@ Public Class Form1
 #Region "Subroutines"
 
     Private Sub doLookup(ByVal strAddress As String)
-        Using cnn As SqlConnection = New SqlConnection("server=172.16.4.57;database=addrep;uid=iusr_read;pwd=<password>")
+        Using cnn As SqlConnection = New SqlConnection(My.Settings.addrepConnectionString)
 
             ' first, clear the items in the combo box
             ' and the text (but don't tank the underlying
@@ -241,7 +241,7 @@ Public Class Form1
 
         ' We put the geocoder call inline because it is more stable than the 
         ' keys that are (at this time) not 100% guaranteed to generate.
-        Using cnn As SqlConnection = New SqlConnection("server=172.16.4.57;database=addrep;uid=iusr_read;pwd=<password>")
+        Using cnn As SqlConnection = New SqlConnection(My.Settings.addrepConnectionString)
 
             ' Now, define the command to run
             ' use a stored procedure to fill this in.
@@ -315,7 +315,7 @@ Public Class Form1
     ''' returns them.
     ''' </summary>
     Private Function doTaxUnit(ByVal X As Integer, ByVal Y As Integer) As String
-        Using cnn As SqlConnection = New SqlConnection("server=172.16.4.57;database=addrep;uid=iusr_read;pwd=<password>")
+        Using cnn As SqlConnection = New SqlConnection(My.Settings.addrepConnectionString)
 
             ' Now, define the command to run
             ' use a stored procedure to fill this in.
