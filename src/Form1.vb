@@ -289,10 +289,10 @@ Public Class Form1
                     Dim strTaxCode As String = doTaxUnit(DR("X"), DR("Y"))
 
                     ' Order must match the grid columns: MailAddLine, MailCityLine, TaxUnit,
-                    ' TaxUnitPrevious, APID, TaxPropID and so on. SrcID fills the APID column. The
-                    ' tax units need at least two values; "301,288" gives current 301 and previous
-                    ' 288.
-                    strRowData = New String() {DR("AddressLine"), DR("CityLine"), strTaxCode.Split(",")(0), strTaxCode.Split(",")(1), DR("SrcID"), DR("TaxPropID"), DR("StreetNumber"), DR("Predirection"), DR("StreetName"), DR("StreetType"), DR("SecUnitDesignator"), DR("SecUnit"), DR("City"), DR("State"), DR("ZipCode"), DR("X"), DR("Y"), DR("Latitude"), DR("Longitude")}
+                    ' TaxUnitPrevious, APID, TaxPropID and so on. SrcID fills the APID column.
+                    ' "301,288" gives current 301 and previous 288; a single "301" leaves the
+                    ' previous one empty.
+                    strRowData = New String() {DR("AddressLine"), DR("CityLine"), strTaxCode.Split(",")(0), (strTaxCode & ",").Split(",")(1), DR("SrcID"), DR("TaxPropID"), DR("StreetNumber"), DR("Predirection"), DR("StreetName"), DR("StreetType"), DR("SecUnitDesignator"), DR("SecUnit"), DR("City"), DR("State"), DR("ZipCode"), DR("X"), DR("Y"), DR("Latitude"), DR("Longitude")}
 
                 End While
             Else

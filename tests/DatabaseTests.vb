@@ -43,6 +43,12 @@ Public Class DatabaseTests
                 FormTests.CallProtected(form.FindMailName_1ComboBox, "OnKeyUp", New KeyEventArgs(Keys.Down))
                 Assert.Equal(Row120, GridRow(form))
                 Assert.Contains("120 N KANSAS AVE", Clipboard.GetText())
+
+                ' A location with a single tax unit leaves the previous tax unit empty.
+                form.txtSearch.Text = "600"
+                form.FindMailName_1ComboBox.SelectedIndex = 0
+                FormTests.CallProtected(form.FindMailName_1ComboBox, "OnDropDownClosed", EventArgs.Empty)
+                Assert.Equal({"600 E 151ST ST", "OLATHE KS 66062", "317", ""}, GridRow(form).Take(4))
             End Sub}).ToArray())
     End Sub
 
