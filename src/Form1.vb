@@ -125,6 +125,7 @@ Public Class Form1
         ' only the inner part shows.
         e.Graphics.DrawPath(p, gp)
         p.Dispose()
+        b.Dispose()
         gp.Dispose()
 
     End Sub
@@ -301,10 +302,10 @@ Public Class Form1
 
         End Using
 
-        ' The grid holds at most one row, which is why doWeb can always read row 0.
+        ' The grid holds at most one row, which doWeb reads as row 0; with no match it is left empty.
         With DataGridView1.Rows
             .Clear()
-            .Add(strRowData)
+            If strRowData IsNot Nothing Then .Add(strRowData)
         End With
 
     End Sub
