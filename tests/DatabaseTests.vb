@@ -9,14 +9,17 @@ Public Class DatabaseTests
         Return form.DataGridView1.Rows(0).Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value)).ToArray()
     End Function
 
-    ' Shows the window, types "1" and picks the candidate 110 N KANSAS AVE, closing the drop-down.
+    ' Types the search and picks the candidate at the index, closing the drop-down.
+    Private Shared Sub Pick(form As AWSTray2.Form1, search As String, index As Integer)
+        form.txtSearch.Text = search
+        form.FindMailName_1ComboBox.SelectedIndex = index
+        FormTests.CallProtected(form.FindMailName_1ComboBox, "OnDropDownClosed", EventArgs.Empty)
+    End Sub
+
+    ' Shows the window, types "1" and picks the candidate 110 N KANSAS AVE.
     Private Shared ReadOnly PickAddress As Action(Of AWSTray2.Form1)() = {
         AddressOf FormTests.ClickTrayIcon,
-        Sub(form)
-            form.txtSearch.Text = "1"
-            form.FindMailName_1ComboBox.SelectedIndex = 1
-            FormTests.CallProtected(form.FindMailName_1ComboBox, "OnDropDownClosed", EventArgs.Empty)
-        End Sub}
+        Sub(form) Pick(form, "1", 1)}
 
     <Fact>
     Public Sub SearchListsOnlyJohnsonCountyCandidates()
@@ -45,9 +48,7 @@ Public Class DatabaseTests
                 Assert.Contains("120 N KANSAS AVE", Clipboard.GetText())
 
                 ' A location with a single tax unit leaves the previous tax unit empty.
-                form.txtSearch.Text = "600"
-                form.FindMailName_1ComboBox.SelectedIndex = 0
-                FormTests.CallProtected(form.FindMailName_1ComboBox, "OnDropDownClosed", EventArgs.Empty)
+                Pick(form, "600", 0)
                 Assert.Equal({"600 E 151ST ST", "OLATHE KS 66062", "317", ""}, GridRow(form).Take(4))
             End Sub}).ToArray())
     End Sub
