@@ -1,4 +1,5 @@
-' Jobs 3 to 6, through the program's own start, with the addrep stand-in (stubs/) running.
+' Search, details, cell click and row header click, through the program's own start, with the
+' addrep stand-in (stubs/) running.
 Public Class DatabaseTests
 
     Private Shared ReadOnly Row110 As String() = {"110 N KANSAS AVE", "OLATHE KS 66061", "301", "288", "10011", "DP24000000 0094", "110", "N", "KANSAS", "AVE", "", "", "OLATHE", "KS", "66061", "2241520.7", "197910.2", "38.884", "-94.819"}

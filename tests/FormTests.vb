@@ -3,7 +3,8 @@ Imports System.Runtime.ExceptionServices
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-' Jobs 1, 2, 7 and 8, through the program's own start, under Xvfb with a tray and a window manager.
+' Start, tray and window, clear and help, through the program's own start, under Xvfb with a tray
+' and a window manager.
 Public Class FormTests
 
     ' Calls a protected member, as the application framework or Windows Forms would.
